@@ -126,7 +126,7 @@ Module Configuration
     ''' </summary>
     Public Function GetSqlConnString()
         Dim ConnStr As String
-        ConnStr = "workstation id=" + CFDataSource + ";packet size=4096;user id=" + CFUser + ";Password=YOUR_DB_PASSWORD;data source=" + CFDataSource + ";persist security info=False;initial catalog=" + CFDatabase
+        ConnStr = "workstation id=" + CFDataSource + ";packet size=4096;user id=" + CFUser + ";Password=" + CFPasswd + ";data source=" + CFDataSource + ";persist security info=False;initial catalog=" + CFDatabase
         Return (ConnStr)
     End Function
 
