@@ -172,13 +172,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
             RaiseEvent GotFocus(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>
+        ''' Sorts the bound rows by SortInfo, so that rows added later take their places too.
+        ''' </summary>
         Friend Sub ApplySort()
+            If GridControl.DataSource Is Nothing OrElse GridControl.BindingContext Is Nothing Then Return
+            Dim rows As DataView = TryCast(CType(GridControl.BindingContext(GridControl.DataSource, GridControl.DataMember), CurrencyManager).List, DataView)
+            Dim order As New List(Of String)
             For Each info As Columns.GridColumnSortInfo In SortInfo
-                Dim column As DataGridViewColumn = GridControl.Columns(info.Column.Name)
-                Dim direction As ListSortDirection = If(info.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, ListSortDirection.Descending, ListSortDirection.Ascending)
-                Dim order As SortOrder = If(direction = ListSortDirection.Descending, SortOrder.Descending, SortOrder.Ascending)
-                If column IsNot Nothing AndAlso (GridControl.SortedColumn IsNot column OrElse GridControl.SortOrder <> order) Then GridControl.Sort(column, direction)
+                order.Add("[" & info.Column.FieldName & "]" & If(info.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, " DESC", " ASC"))
             Next
+            If rows IsNot Nothing AndAlso rows.Sort <> String.Join(", ", order) Then rows.Sort = String.Join(", ", order)
         End Sub
     End Class
 End Namespace
