@@ -114,6 +114,17 @@ Public Class ChequeTests
         Assert.AreEqual("", form.TbxPAY_NO.Text)
 
         CollectionAssert.IsEmpty(MessagesOf(Sub() LeaveField(form.TbxPAY_NO)))
+
+        Execute("DROP TABLE PS_PAYMENT")
+        Try
+            form.TbxPAY_NO.Text = "PAY-1"
+            Dim messages As List(Of String) = MessagesOf(Sub() LeaveField(form.TbxPAY_NO))
+            StringAssert.Contains("no such table: PS_PAYMENT", messages(0))
+            Assert.AreEqual("ไม่มีเลขที่จ่ายนี้", messages(1))
+            Assert.AreEqual("", form.TbxPAY_NO.Text)
+        Finally
+            Execute("CREATE TABLE PS_PAYMENT (PAY_NO varchar(20) PRIMARY KEY)")
+        End Try
     End Sub
 
     <Test>
