@@ -14,7 +14,7 @@ mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --port "${datasource##*,}" --
     --database "$(setting DATABASE_FACTORY)" --script db/schema.sql > data/server.log 2>&1 &
 server=$!
 trap 'kill $server' EXIT
-until grep -q listening data/server.log; do sleep 0.2; done
+until grep -qs listening data/server.log; do sleep 0.2; done
 export MONO_IOMAP=all CRYSTAL_PRINTER_DIR="$PWD/printed"
 cd src/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then mono BRIDEDOR.exe; else xvfb-run -a -s "-screen 0 1280x1024x24" mono BRIDEDOR.exe; fi

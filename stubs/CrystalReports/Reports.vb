@@ -199,7 +199,7 @@ Namespace CrystalDecisions.Windows.Forms
             If report Is Nothing Then Return
             Dim y As Integer = 10
             For Each line As String In report.PageLines()
-                TextRenderer.DrawText(e.Graphics, line, Font, New Point(10, y), Color.Black)
+                e.Graphics.DrawString(line, Font, Brushes.Black, 10, y)
                 y += Font.Height + 4
             Next
         End Sub

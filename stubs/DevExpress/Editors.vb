@@ -313,6 +313,7 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             Appearance = New DevExpress.Utils.AppearanceObject(Me)
+            AutoSize = True
         End Sub
 
         Public ReadOnly Property Appearance As DevExpress.Utils.AppearanceObject
@@ -473,10 +474,20 @@ Namespace DevExpress.XtraEditors
             ChangeValue(If(row Is Nothing, Nothing, row(Properties.ValueMember)))
         End Sub
 
-        ''' <summary>
-        ''' The list is filled from the rows the data source holds when it opens.
-        ''' </summary>
+        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+            FillList()
+            MyBase.OnEnter(e)
+        End Sub
+
         Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
+            FillList()
+            MyBase.OnDropDown(e)
+        End Sub
+
+        ''' <summary>
+        ''' The list holds the rows that the data source holds when the editor is entered or opened.
+        ''' </summary>
+        Private Sub FillList()
             Dim shown As String = Text
             _settingText = True
             _listRows = Properties.Rows
@@ -491,7 +502,6 @@ Namespace DevExpress.XtraEditors
             DropDownWidth = Math.Max(Me.Width, width)
             Text = shown
             _settingText = False
-            MyBase.OnDropDown(e)
         End Sub
 
         Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
