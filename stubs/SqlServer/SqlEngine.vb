@@ -263,9 +263,8 @@ Namespace SqlServer
             End Using
         End Function
 
-        ' Runs a stored procedure; declared parameters the call does not give are NULL.
+        ' Runs a stored procedure, named as CleanName gives it; declared parameters the call does not give are NULL.
         Public Function CallProcedure(ByVal name As String, ByVal given As Dictionary(Of String, Object)) As ExecResult
-            name = CleanName(name)
             Dim proc As String()
             Try
                 proc = FindProcedure(name)

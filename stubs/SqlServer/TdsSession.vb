@@ -361,7 +361,8 @@ Namespace SqlServer
             End Try
 
             Dim res As ExecResult
-            If procId = 10 OrElse procName.Replace("[", "").Replace("]", "").ToLowerInvariant().EndsWith("sp_executesql") Then
+            procName = SqlEngine.CleanName(procName)
+            If procId = 10 OrElse procName.ToLowerInvariant().EndsWith("sp_executesql") Then
                 ' sp_executesql: the statement, the declarations, then the named values.
                 procName = "sp_executesql"
                 Dim sql As String = If(positional.Count > 0, Convert.ToString(positional(0)), "")
@@ -369,7 +370,6 @@ Namespace SqlServer
             ElseIf procId >= 0 Then
                 res = New ExecResult() With {.ErrorText = "Procedure id " & procId & " is not supported."}
             Else
-                procName = SqlEngine.CleanName(procName)
                 res = engine.CallProcedure(procName, named)
             End If
             Send(Reply(res, True, procName))
