@@ -467,6 +467,16 @@ Namespace DevExpress.XtraEditors
             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>
+        ''' Choosing an item of the list chooses its row, even when the box's text stays the same.
+        ''' </summary>
+        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
+            MyBase.OnSelectedIndexChanged(e)
+            If _settingText OrElse SelectedIndex < 0 Then Return
+            Dim row As DataRow = Properties.FindRow(Properties.DisplayMember, Items(SelectedIndex))
+            ChangeValue(If(row Is Nothing, Nothing, row(Properties.ValueMember)))
+        End Sub
+
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
             If _settingText Then Return
@@ -485,7 +495,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         ''' <summary>
-        ''' The list holds the rows that the data source holds when the editor is entered or opened.
+        ''' The list holds the rows that the data source holds when the editor is entered or opened;
+        ''' rows removed from their table since then are not drawn.
         ''' </summary>
         Private Sub FillList()
             Dim shown As String = Text
@@ -506,7 +517,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
             e.DrawBackground()
-            If e.Index >= 0 AndAlso e.Index < _listRows.Length Then
+            If e.Index >= 0 AndAlso e.Index < _listRows.Length AndAlso _listRows(e.Index).RowState <> DataRowState.Detached Then
                 Dim x As Integer = e.Bounds.X
                 For Each column As Controls.LookUpColumnInfo In Properties.Columns
                     If column.Visible AndAlso _listRows(e.Index).Table.Columns.Contains(column.FieldName) Then

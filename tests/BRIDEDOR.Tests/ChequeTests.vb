@@ -104,6 +104,26 @@ Public Class ChequeTests
     End Sub
 
     <Test>
+    Public Sub TheDropDownAfterALanguageSwitchListsTheRefilledSuppliers()
+        form.TbxVCODE.Focus()
+        form.RdoLanguage.Focus()
+        form.RdoLanguage.SelectedIndex = 0
+        ChooseFromList(form.TbxVCODE, 0)
+        Assert.AreEqual("บริษัท หนึ่ง", form.TbxVNAME.Text)
+        CollectionAssert.IsEmpty(MessagesOf(AddressOf form.BtnViewReport.PerformClick))
+        StringAssert.Contains("|V_CUST_NAME = บริษัท หนึ่ง|", Preview())
+    End Sub
+
+    <Test>
+    Public Sub ChoosingTheSupplierChosenBeforeAClearChoosesItAgain()
+        ChooseFromList(form.TbxVCODE, 0)
+        form.BtnClear.PerformClick()
+        ChooseFromList(form.TbxVCODE, 0)
+        Assert.AreEqual("S001", form.TbxVCODE.EditValue)
+        Assert.AreEqual("First Co", form.TbxVNAME.Text)
+    End Sub
+
+    <Test>
     Public Sub LeavingPayNoKeepsAKnownNumberAndEmptiesAnUnknownOne()
         form.TbxPAY_NO.Text = "PAY-1"
         CollectionAssert.IsEmpty(MessagesOf(Sub() LeaveField(form.TbxPAY_NO)))

@@ -44,4 +44,15 @@ Friend Module Screen
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Opens the box's drop-down, lets it draw, and clicks the item at the index in Mono's list.
+    ''' </summary>
+    Friend Sub ChooseFromList(ByVal box As ComboBox, ByVal index As Integer)
+        box.DroppedDown = True
+        Application.DoEvents()
+        Dim list As Control = CType(GetType(ComboBox).GetField("listbox_ctrl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box), Control)
+        list.GetType().GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 2, index * box.ItemHeight + 2, 0)})
+        Application.DoEvents()
+    End Sub
+
 End Module
