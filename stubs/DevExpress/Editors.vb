@@ -472,14 +472,15 @@ Namespace DevExpress.XtraEditors
         ''' </summary>
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
-            If _settingText OrElse SelectedIndex < 0 Then Return
-            Dim row As DataRow = Properties.FindRow(Properties.DisplayMember, Items(SelectedIndex))
-            ChangeValue(If(row Is Nothing, Nothing, row(Properties.ValueMember)))
+            If Not _settingText AndAlso SelectedIndex >= 0 Then ChooseRowOfText()
         End Sub
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
-            If _settingText Then Return
+            If Not _settingText Then ChooseRowOfText()
+        End Sub
+
+        Private Sub ChooseRowOfText()
             Dim row As DataRow = Properties.FindRow(Properties.DisplayMember, Text)
             ChangeValue(If(row Is Nothing, Nothing, row(Properties.ValueMember)))
         End Sub
