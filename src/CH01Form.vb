@@ -128,7 +128,7 @@ Public Class CH01Form
 
     End Function
 
-    Private Sub SaveData()
+    Private Function SaveData() As Boolean
 
         Try
             sqlconn.Open()
@@ -150,14 +150,16 @@ Public Class CH01Form
             sqlcmd.Parameters.AddWithValue("@P_USER_ID", IIf(LoginUser = "", DomainUser, LoginUser))
 
             sqlcmd.ExecuteNonQuery()
+            SaveData = True
 
         Catch myerror As System.Exception
             MsgBox(myerror.Message)
+            SaveData = False
         Finally
             sqlconn.Close()
         End Try
 
-    End Sub
+    End Function
     Private Sub DeleteData()
         Try
             sqlconn.Open()
@@ -271,9 +273,10 @@ Public Class CH01Form
             ' stored amount, pay number and bank with the payment lookup.
             TbxVCODE.Tag = "LOADING"
             LoadDetail()
-            ' Tag stays non-Nothing after a cheque is loaded, so later supplier or pay-date
-            ' changes skip LoadPayment. Only the print handler resets it to Nothing.
-            TbxVCODE.Tag = "cheque_no"
+            ' Tag stays non-Nothing after a cheque is loaded (LoadDetail enabled Cancel), so later
+            ' supplier or pay-date changes skip LoadPayment. A number not stored resets it to
+            ' Nothing, as the print handler does, so the payment lookup runs for a new cheque.
+            TbxVCODE.Tag = IIf(btnCANCEL.Enabled, "cheque_no", Nothing)
         End If
     End Sub
     Private Sub btnCANCEL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCANCEL.Click
@@ -376,10 +379,9 @@ Public Class CH01Form
     Private Sub SimpleButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
 
 
-        If ValidateSave() = True Then
-            ' SaveData shows errors without rethrowing them, so this flow goes on to reload and
-            ' print even when the save failed.
-            SaveData()
+        ' SaveData shows its errors and returns False, so a failed save is neither reloaded nor
+        ' printed.
+        If ValidateSave() = True AndAlso SaveData() Then
             ' Reloads the record just saved so the form shows stored values and enables Cancel.
             ' The Tag guard again keeps LoadPayment from running during the reload.
             TbxVCODE.Tag = "LOADING"

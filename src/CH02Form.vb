@@ -181,39 +181,43 @@ Public Class CH02Form
         If Me.TbxCustCode.Text <> "" Then
 
             ' The connection is opened before the confirmation and closed whether or not the user
-            ' confirms.
-            sqlconn1.Open()
+            ' confirms, also when opening it or the delete fails.
+            Try
+                sqlconn1.Open()
 
 
-            If MessageBox.Show("ยืนยันการลบข้อมูล  ", "  ยืนยันการลบข้อมูล", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
+                If MessageBox.Show("ยืนยันการลบข้อมูล  ", "  ยืนยันการลบข้อมูล", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
 
-                Dim sqlcommand As SqlClient.SqlTransaction = sqlconn1.BeginTransaction
+                    Dim sqlcommand As SqlClient.SqlTransaction = sqlconn1.BeginTransaction
 
-                Try
-                    Dim sqlcom As SqlClient.SqlCommand
-                    sqlcom = sqlconn1.CreateCommand
-                    sqlcom.Transaction = sqlcommand
+                    Try
+                        Dim sqlcom As SqlClient.SqlCommand
+                        sqlcom = sqlconn1.CreateCommand
+                        sqlcom.Transaction = sqlcommand
 
-                    sqlcom.CommandText = "DELETE FROM CS_supplier_CHEQUE WHERE CUST_CODE = @CUST_CODE "
-                    sqlcom.Parameters.AddWithValue("@CUST_CODE", Me.TbxCustCode.Text)
-                    sqlcom.ExecuteNonQuery()
-                    sqlcommand.Commit()
+                        sqlcom.CommandText = "DELETE FROM CS_supplier_CHEQUE WHERE CUST_CODE = @CUST_CODE "
+                        sqlcom.Parameters.AddWithValue("@CUST_CODE", Me.TbxCustCode.Text)
+                        sqlcom.ExecuteNonQuery()
+                        sqlcommand.Commit()
 
-                    MessageBox.Show("ลบข้อมูลเรียบร้อย", "ผลการทำงาน", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    clear()
+                        MessageBox.Show("ลบข้อมูลเรียบร้อย", "ผลการทำงาน", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        clear()
 
-                Catch ex As SqlException
+                    Catch ex As SqlException
 
-                    sqlcommand.Rollback()
+                        sqlcommand.Rollback()
 
-                    MsgBox(ex.Message, MsgBoxStyle.Critical)
+                        MsgBox(ex.Message, MsgBoxStyle.Critical)
 
-                End Try
+                    End Try
 
-            End If
-            
+                End If
 
-            sqlconn1.Close()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            Finally
+                sqlconn1.Close()
+            End Try
         Else
             MsgBox("This [Supplier Code] = """)
         End If

@@ -39,7 +39,7 @@ Module Configuration
 
     ''' <summary>
     ''' Returns the 1-based DATABASE_nn section numbers whose IPFORMAT is a prefix of this machine's
-    ''' first address. The CF* and domain globals are filled only when exactly one section matches.
+    ''' first IPv4 address. The CF* and domain globals are filled only when exactly one section matches.
     ''' An empty or multi-entry list leaves them as they were.
     ''' </summary>
     Public Function ConfigLoader(ByVal inipath As String) As ArrayList
@@ -49,8 +49,9 @@ Module Configuration
         Dim host As System.Net.IPHostEntry
         host = System.Net.Dns.GetHostEntry(System.Environment.MachineName)
         Caddering = host.AddressList
-        ' Only the first address from the DNS lookup is matched.
-        Dim ip As String = Caddering(0).ToString
+        ' Only the first IPv4 address from the DNS lookup is matched, or the first address when it
+        ' lists none, since IPFORMAT holds a dotted IPv4 prefix.
+        Dim ip As String = If(Array.Find(Caddering, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork), Caddering(0)).ToString
 
         ConfigLoader = New ArrayList()
         Dim ini As New IniFile(inipath)

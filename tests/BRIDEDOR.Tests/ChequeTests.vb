@@ -188,6 +188,22 @@ Public Class ChequeTests
     End Sub
 
     <Test>
+    Public Sub PrintPrintsNothingWhenTheSaveFails()
+        Execute("ALTER TABLE CS_LOG_CHEQUE RENAME TO CS_LOG_CHEQUE_OFF")
+        Try
+            form.TbxCHEQUE_NO.Text = "CQ-1"
+            form.TbxVCODE.Text = "S001"
+            CollectionAssert.IsEmpty(MessagesOf(AddressOf form.BtnViewReport.PerformClick))
+            Dim messages As List(Of String) = MessagesOf(AddressOf form.BtnPrint.PerformClick)
+            Assert.AreEqual(1, messages.Count)
+            StringAssert.Contains("no such table: CS_LOG_CHEQUE", messages(0))
+            Assert.IsFalse(Directory.Exists(printed))
+        Finally
+            Execute("ALTER TABLE CS_LOG_CHEQUE_OFF RENAME TO CS_LOG_CHEQUE")
+        End Try
+    End Sub
+
+    <Test>
     Public Sub PrintUsesTheLayoutOfTheBank()
         Dim layouts As New List(Of String)
         For Each bank As Integer In {4, 2, 3}
@@ -227,6 +243,15 @@ Public Class ChequeTests
         LeaveField(form.TbxCHEQUE_NO)
         Assert.AreEqual("CQ-7|10/12/2026|20/12/2026|S001|First Co Ltd|2,750.50|False|2|PAY-1", Shown())
         Assert.IsTrue(form.btnCANCEL.Enabled)
+    End Sub
+
+    <Test>
+    Public Sub LeavingANewChequeNumberKeepsThePaymentLookup()
+        form.TbxCHEQUE_NO.Text = "CQ-6"
+        LeaveField(form.TbxCHEQUE_NO)
+        form.TbxVCODE.Text = "S001"
+        Assert.AreEqual("CQ-6|10/12/2026|" & form.TbxCHEQUE_DATE.Text & "|S001|First Co|1,500.00|True|0|PS-9", Shown())
+        Assert.IsFalse(form.btnCANCEL.Enabled)
     End Sub
 
     <Test>

@@ -92,6 +92,22 @@ Public Class SupplierTests
     End Sub
 
     <Test>
+    Public Sub DeleteShowsTheErrorWhenTheServerIsUnreachable()
+        Dim dataSource As String = BRIDEDOR.Configuration.CFDataSource
+        form.Close()
+        BRIDEDOR.Configuration.CFDataSource = dataSource.Split(","c)(0) & ",1"
+        Try
+            form = BRIDEDOR.My.MyProject.Forms.CH02Form
+            MessagesOf(AddressOf form.Show)
+            Fill("S001", "", "", "")
+            Assert.AreEqual(2, MessagesOf(AddressOf form.BtnDelete.PerformClick).Count)
+        Finally
+            BRIDEDOR.Configuration.CFDataSource = dataSource
+        End Try
+        Assert.AreEqual(2, Table("SELECT * FROM CS_SUPPLIER_CHEQUE").Rows.Count)
+    End Sub
+
+    <Test>
     Public Sub ClearEmptiesTheFields()
         Fill("S001", "a", "b", "c")
         form.BtnClear.PerformClick()
