@@ -288,7 +288,7 @@ Public Class CH01Form
         End If
     End Sub
 
-    Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnViewReport.Click
+    Private Sub BtnViewReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnViewReport.Click
 
         ' These shared values are set before validation, so they change even when the preview is
         ' refused.
@@ -376,7 +376,7 @@ Public Class CH01Form
 
     End Sub
 
-    Private Sub SimpleButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
+    Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
 
 
         ' SaveData shows its errors and returns False, so a failed save is neither reloaded nor
@@ -402,7 +402,7 @@ Public Class CH01Form
 
     End Sub
 
-    Private Sub RadioGroup2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoLanguage.SelectedIndexChanged
+    Private Sub RdoLanguage_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoLanguage.SelectedIndexChanged
         TbxVCODE.SelectionStart = 0
         TbxVCODE.ClosePopup()
         ' Clearing the supplier also empties the name through EditValueChanged, so the name is
