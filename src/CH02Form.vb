@@ -188,24 +188,24 @@ Public Class CH02Form
 
                 If MessageBox.Show("ยืนยันการลบข้อมูล  ", "  ยืนยันการลบข้อมูล", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
 
-                    Dim sqlcommand As SqlClient.SqlTransaction = sqlconn1.BeginTransaction
+                    Dim sqltrans As SqlClient.SqlTransaction = sqlconn1.BeginTransaction
 
                     Try
                         Dim sqlcom As SqlClient.SqlCommand
                         sqlcom = sqlconn1.CreateCommand
-                        sqlcom.Transaction = sqlcommand
+                        sqlcom.Transaction = sqltrans
 
                         sqlcom.CommandText = "DELETE FROM CS_supplier_CHEQUE WHERE CUST_CODE = @CUST_CODE "
                         sqlcom.Parameters.AddWithValue("@CUST_CODE", Me.TbxCustCode.Text)
                         sqlcom.ExecuteNonQuery()
-                        sqlcommand.Commit()
+                        sqltrans.Commit()
 
                         MessageBox.Show("ลบข้อมูลเรียบร้อย", "ผลการทำงาน", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         clear()
 
                     Catch ex As SqlException
 
-                        sqlcommand.Rollback()
+                        sqltrans.Rollback()
 
                         MsgBox(ex.Message, MsgBoxStyle.Critical)
 
