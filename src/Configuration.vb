@@ -45,13 +45,13 @@ Module Configuration
     Public Function ConfigLoader(ByVal inipath As String) As ArrayList
 
         Dim iFound As Integer
-        Dim Caddering As System.Net.IPAddress()
+        Dim addresses As System.Net.IPAddress()
         Dim host As System.Net.IPHostEntry
         host = System.Net.Dns.GetHostEntry(System.Environment.MachineName)
-        Caddering = host.AddressList
+        addresses = host.AddressList
         ' Only the first IPv4 address from the DNS lookup is matched, or the first address when it
         ' lists none, since IPFORMAT holds a dotted IPv4 prefix.
-        Dim ip As String = If(Array.Find(Caddering, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork), Caddering(0)).ToString
+        Dim ip As String = If(Array.Find(addresses, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork), addresses(0)).ToString
 
         ConfigLoader = New ArrayList()
         Dim ini As New IniFile(inipath)
@@ -81,7 +81,7 @@ Module Configuration
 
             iFound = 0
             For i As Integer = 0 To ipLoader.Count - 1
-                Dim sSubstr As String = CStr(ip).Substring(0, Math.Min(ip.Length, ipLoader(i).ToString.Length))
+                Dim sSubstr As String = ip.Substring(0, Math.Min(ip.Length, ipLoader(i).ToString.Length))
 
                 If String.Compare(ipLoader(i).ToString, sSubstr) = 0 Then
                     ConfigLoader.Add(i + 1)
