@@ -58,7 +58,7 @@ Module Configuration
         Dim ipLoader As New ArrayList()
 
         ' A missing file ends the whole process, not just this call.
-        If Not ini.IsCFGFileExit() Then
+        If Not ini.IsCFGFileExist() Then
             MsgBox("Program Config File not Exit.")
             End
         End If

@@ -10,7 +10,7 @@ Public Class IniFile
         Me.path = path
     End Sub
 
-    Public Function IsCFGFileExit() As Boolean
+    Public Function IsCFGFileExist() As Boolean
         Return System.IO.File.Exists(path)
     End Function
 
