@@ -83,8 +83,8 @@ Module DateFunction
     ''' month outside "01" to "12" leaves the month blank. A year shorter than four characters
     ''' throws and returns "".
     ''' </summary>
-    Public Function ThDate2ChequeDate(ByVal Cheque As String) As String
-        If Cheque = "" Then
+    Public Function ThDate2ChequeDate(ByVal ThDate As String) As String
+        If ThDate = "" Then
             ThDate2ChequeDate = ""
             Exit Function
         End If
@@ -93,7 +93,7 @@ Module DateFunction
         ThDate2ChequeDate = ""
         Dim sMonth As String
         Try
-            thdateDetail = Cheque.Split("/") ' 28/02/2006
+            thdateDetail = ThDate.Split("/") ' 28/02/2006
             sMonth = ""
             Select Case thdateDetail(1)
                 Case "01"
@@ -121,7 +121,7 @@ Module DateFunction
                 Case "12"
                     sMonth = "DEC'"
             End Select
-            ThDate2ChequeDate = thdateDetail(0) & " " & sMonth & " " & thdateDetail((2)).Substring(2, 2)
+            ThDate2ChequeDate = thdateDetail(0) & " " & sMonth & " " & thdateDetail(2).Substring(2, 2)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -137,13 +137,13 @@ Module DateFunction
             Exit Function
         End If
 
-        Dim dbdateDetail() As String
+        Dim chequeDateDetail() As String
         ChequeDate2DBDate = ""
         Dim sMonth As String
         Try
-            dbdateDetail = ChequeDate.Split(" ") ' DD MMM YY
+            chequeDateDetail = ChequeDate.Split(" ") ' DD MMM YY
             sMonth = ""
-            Select Case dbdateDetail(1)
+            Select Case chequeDateDetail(1)
                 Case "JAN"
                     sMonth = "01"
                 Case "FEB"
@@ -169,7 +169,7 @@ Module DateFunction
                 Case "DEC"
                     sMonth = "12"
             End Select
-            ChequeDate2DBDate = dbdateDetail(2) & "-" & sMonth & "-" & dbdateDetail(0)
+            ChequeDate2DBDate = chequeDateDetail(2) & "-" & sMonth & "-" & chequeDateDetail(0)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -184,13 +184,13 @@ Module DateFunction
             Exit Function
         End If
 
-        Dim dbdateDetail() As String
+        Dim chequeDateDetail() As String
         ChequeDate2ThDate = ""
         Dim sMonth As String
         Try
-            dbdateDetail = ChequeDate.Split(" ") ' DD MMM YY
+            chequeDateDetail = ChequeDate.Split(" ") ' DD MMM YY
             sMonth = ""
-            Select Case dbdateDetail(1)
+            Select Case chequeDateDetail(1)
                 Case "JAN"
                     sMonth = "01"
                 Case "FEB"
@@ -216,7 +216,7 @@ Module DateFunction
                 Case "DEC"
                     sMonth = "12"
             End Select
-            ChequeDate2ThDate = dbdateDetail(0) & "/" & sMonth & "/20" & dbdateDetail(2)
+            ChequeDate2ThDate = chequeDateDetail(0) & "/" & sMonth & "/20" & chequeDateDetail(2)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
