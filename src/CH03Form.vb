@@ -4,14 +4,12 @@ Public Class CH03Form
     End Sub
 
     Private Sub CH03Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim _Date As String = ""
         Dim DateArr() As String
-        ' Fewer than three slash-separated parts throws here, outside the Try; extra parts are
-        ' dropped. "a/b/c" becomes "abc".
         DateArr = Configuration.TDate.Trim.Split("/"c)
-        _Date = DateArr(0) & DateArr(1) & DateArr(2)
-        ' Overwrites the shared value; unless it is reset, a later load finds no slash and fails.
-        Configuration.TDate = _Date
+        ' Fewer than three slash-separated parts throws here, outside the Try; extra parts are
+        ' dropped. "a/b/c" becomes "abc". This overwrites the shared value; unless it is reset, a
+        ' later load finds no slash and fails.
+        Configuration.TDate = DateArr(0) & DateArr(1) & DateArr(2)
         ' Exact, case-sensitive match; any other bank gets the Tokyo layout.
         If Configuration.TypeBank = "KRUNGSRI" Then
             ReportViewerMini1.InitReport(New ChequeBankBAY)
