@@ -89,9 +89,8 @@ Public Class CH01Form
                 TbxPAY_NO.Text = dr("PS_NO").ToString
                 TbxAmount.EditValue = Val(dr("TOTAL_AMT").ToString)
                 ' A bank code of BTMU selects index 0 (new Tokyo-Mitsubishi layout). Any other
-                ' code, cash included, selects index 3 (Sumitomo); the string "3" is converted to
-                ' 3 on assignment.
-                RdoBank.SelectedIndex = IIf(dr("PS_BANK_CODE").ToString = "BTMU", 0, "3")
+                ' code, cash included, selects index 3 (Sumitomo).
+                RdoBank.SelectedIndex = IIf(dr("PS_BANK_CODE").ToString = "BTMU", 0, 3)
                 CheckAC.Checked = True
             End If
         Catch ex As System.Exception
@@ -337,7 +336,6 @@ Public Class CH01Form
 
                 ReportViewerMini1.AddParameterWithValue("V_CUST_CODE", TbxVCODE.EditValue)
                 Dim r() As DataRow = DataTable1.Select("CUST_CODE = '" & TbxVCODE.EditValue & "' ", "CUST_CODE ASC")
-                Dim s As String = ""
 
                 If r.Length > 0 Then
                     If RdoLanguage.SelectedIndex = 0 Then
